@@ -197,9 +197,9 @@ Partial Public Class frmMAIN : Inherits System.Windows.Forms.Form
 
         Cancel = False
 
-        ' FilesCopied restarts at zero for each run, but totalSize is not reset here, so the MB
-        ' figure adds up over every run in this session.
+        ' FilesCopied and totalSize restart at zero for each run.
         FilesCopied = 0
+        totalSize = 0
         Me.btnArchSel.Enabled = False
 
         Me.btnArchAll.Enabled = False
@@ -284,14 +284,14 @@ Partial Public Class frmMAIN : Inherits System.Windows.Forms.Form
                             System.Threading.Thread.Sleep(100)
                             Application.DoEvents()
                         End While
-                        ' A failed copy is only logged. The file is still added to FilesCopied and
-                        ' totalSize below.
+                        ' A failed copy is only logged and not added to FilesCopied and totalSize.
                         If (zz.hasErrored() = True) Then
                             lstStatus.Items.Insert(0, (Now & "   " & zz.Ex().ToString & vbCrLf & "With: From-" & fiSourceFile.FullName & " To-" & fiDestFile.FullName & vbCrLf & vbCrLf))
+                        Else
+                            totalSize = totalSize + fiSourceFile.Length
+                            FilesCopied = FilesCopied + 1
                         End If
                         zz.Dispose()
-                        totalSize = totalSize + fiSourceFile.Length
-                        FilesCopied = FilesCopied + 1
                         ' CInt rounds to the nearest whole MB, with halves going to the even
                         ' number. For example, 1,572,864 bytes is 1.5 MB and shows as 2.
                         lstStatus.Items.Insert(0, (Now & "   " & "Total Files Copied: " & FilesCopied & " Total Size: " & CInt(totalSize / 1024 / 1024) & " MB"))
@@ -335,6 +335,7 @@ Partial Public Class frmMAIN : Inherits System.Windows.Forms.Form
         Cancel = False
 
         FilesCopied = 0
+        totalSize = 0
         Me.btnArchSel.Enabled = False
 
         Me.btnArchAll.Enabled = False
@@ -411,10 +412,11 @@ Partial Public Class frmMAIN : Inherits System.Windows.Forms.Form
                         End While
                         If (zz.hasErrored() = True) Then
                             lstStatus.Items.Insert(0, (Now & "   " & zz.Ex().ToString & vbCrLf & "With: From-" & fiSourceFile.FullName & " To-" & fiDestFile.FullName & vbCrLf & vbCrLf))
+                        Else
+                            totalSize = totalSize + fiSourceFile.Length
+                            FilesCopied = FilesCopied + 1
                         End If
                         zz.Dispose()
-                        totalSize = totalSize + fiSourceFile.Length
-                        FilesCopied = FilesCopied + 1
                         lstStatus.Items.Insert(0, (Now & "   " & "Total Files Copied: " & FilesCopied & " Total Size: " & CInt(totalSize / 1024 / 1024) & " MB"))
                         lstStatus.Items.Insert(0, (Now & "   " & "DONE"))
                     Else

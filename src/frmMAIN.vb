@@ -82,7 +82,7 @@ Partial Public Class frmMAIN
     ''' "|" separators.
     ''' </summary>
     Const cMP3Filter As String = "MP3 Files (*.Mp3)|*.MP3"
-    Const cWAVFilter As String = "Wave Files (*.WAV)|*.WAV"
+    Friend Const cWAVFilter As String = "Wave Files (*.WAV)|*.WAV"
     ''' <summary>
     ''' The MP3 encoder is expected beside the executable as well; conversion depends on that file
     ''' being present there.
