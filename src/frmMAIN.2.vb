@@ -124,13 +124,18 @@ Partial Public Class frmMAIN : Inherits System.Windows.Forms.Form
     End Sub
 
     Private Sub frmMAIN_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
-        ' Ends the message loop for every form, so closing this window ends the program.
+        ' Ends the message loop for every form, so closing this window ends the program. Under
+        ' Mono, Application.Exit raises Closing again, so it is only called the first time.
+        Static bExiting As Boolean
+        If bExiting Then Exit Sub
+        bExiting = True
         Application.Exit()
     End Sub
 
     'Put the event for even monitoring into a sub
-    Private Sub FileAdded(ByVal sender As Object, ByVal e As FileSystemEventArgs)
+    Private Sub FileAdded(ByVal sender As Object, ByVal e As FileSystemEventArgs) Handles FSW1.Created
         MsgBox("File was added", MsgBoxStyle.Information)
+        ArchiveAction()
     End Sub
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnArchAll.Click
@@ -489,7 +494,7 @@ Partial Public Class frmMAIN : Inherits System.Windows.Forms.Form
 
     ''' <summary>
     ''' The search starts at index 1, so a backslash at index 0 is never counted. For "C:\VM\a.wav"
-    ''' the last backslash is at 5 and Substring(1, 5) gives ":\VM\". With no later backslash the
+    ''' the last backslash is at 5 and Substring(0, 6) gives "C:\VM\". With no later backslash the
     ''' result is an empty string.
     ''' </summary>
     Public Function dirPart(ByVal fullPath As String) As String
@@ -497,7 +502,7 @@ Partial Public Class frmMAIN : Inherits System.Windows.Forms.Form
         Dim i As Integer = 1
         i = fullPath.IndexOf("\", i)
 
-        Dim lastOccurrance As Integer
+        Dim lastOccurrance As Integer = -1
 
         While i > 0
             lastOccurrance = i
@@ -505,7 +510,7 @@ Partial Public Class frmMAIN : Inherits System.Windows.Forms.Form
             i = fullPath.IndexOf("\", i + 1)
         End While
 
-        Return fullPath.Substring(1, lastOccurrance)
+        Return fullPath.Substring(0, lastOccurrance + 1)
     End Function
 
     Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click
@@ -541,6 +546,7 @@ Partial Public Class frmMAIN : Inherits System.Windows.Forms.Form
                 ' send in the process.
                 System.Web.Mail.SmtpMail.Send(smail)
                 MsgBox("Test message sent successfully!", MsgBoxStyle.Information)
+                lstStatus.Items.Insert(0, (Now & "   Email setup tested successfully."))
             Catch ex As System.Exception
                 MsgBox("The following exception occurred: " + ex.ToString)
                 ' Shows one box for each nested exception, starting with the outermost.
@@ -550,7 +556,6 @@ Partial Public Class frmMAIN : Inherits System.Windows.Forms.Form
                 End While
             End Try
         End If
-        lstStatus.Items.Insert(0, (Now & "   Email setup tested successfully."))
     End Sub
 
     ''' <summary>
@@ -631,14 +636,14 @@ Partial Public Class frmMAIN : Inherits System.Windows.Forms.Form
 
         If result = Windows.Forms.DialogResult.OK Then
             txtArchivePath.Text = FldrSel.SelectedPath
-        End If
-        ' The other tabs are turned on even if the dialog was cancelled.
-        tabSchedulePage.Enabled = True
-        tabNotify.Enabled = True
-        tabMainPage.Enabled = True
+            ' Only a picked folder turns the other tabs on.
+            tabSchedulePage.Enabled = True
+            tabNotify.Enabled = True
+            tabMainPage.Enabled = True
 
-        MenuItem13.Enabled = True
-        MenuItem19.Enabled = True
+            MenuItem13.Enabled = True
+            MenuItem19.Enabled = True
+        End If
     End Sub
 
 #Region "Compression"

@@ -414,9 +414,9 @@ Partial Public Class frmMAIN
     Private Sub t_Elapsed(ByVal sender As System.Object, ByVal e As System.Timers.ElapsedEventArgs) Handles t.Elapsed
         Dim ts As TimeSpan = targetTime.Subtract(Now)
         If ts.TotalSeconds <= 0 Then
-            ' PerformClick runs cmdSetSchedule_Click, which moves targetTime to the next period
-            ' before the archive runs. Later ticks then count down to the new time.
-            cmdSetSchedule.PerformClick()
+            ' cmdSetSchedule_Click moves targetTime to the next period before the archive runs,
+            ' whichever tab is showing. Later ticks then count down to the new time.
+            cmdSetSchedule_Click(cmdSetSchedule, EventArgs.Empty)
             MsgBox(DateTime.Now.ToString, 0, Nothing)
             Me.WindowState = FormWindowState.Normal
             ArchiveAction()
@@ -538,7 +538,11 @@ Partial Public Class frmMAIN
         h = h Mod 24
 
         ' In this mode the file watcher triggers archiving, so the countdown timer is stopped.
+        ' It watches the VM folder and the mailbox folders under it, and only in this mode.
+        FSW1.EnableRaisingEvents = False
         If radioNewFileArrives.Checked = True Then
+            FSW1.Path = txtPathLoc.Text
+            FSW1.IncludeSubdirectories = True
             FSW1.EnableRaisingEvents = True
             t.Stop()
             StatusBarPanel1.Text = "Time till next scheduled archive : " & "00:00"
@@ -585,20 +589,21 @@ Partial Public Class frmMAIN
     ''' Disables the schedule controls; choosing a schedule option enables them again.
     ''' </summary>
     Private Sub cmdClearSchedule_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdClearSchedule.Click
-        cmdSetSchedule.Enabled = False
-        cmbTimeList.Enabled = False
-        cmdClearSchedule.Enabled = False
-        cmbAMPM.Enabled = False
-        cmbDayList.Enabled = False
-        chkEmailNotify.Enabled = False
-        ' If this option was checked, unchecking it runs radioNewFileArrives_CheckedChanged. That
-        ' handler sets cmdSetSchedule and chkEmailNotify back to enabled after the lines above.
+        ' Unchecking an option runs its CheckedChanged handler, which enables the controls, so
+        ' the options are unchecked before the controls are disabled.
         radioNewFileArrives.Checked = False
         radioHourly.Checked = False
         radioDaily.Checked = False
         radioWeekly.Checked = False
         radio15Days.Checked = False
         radio30Days.Checked = False
+        cmdSetSchedule.Enabled = False
+        cmbTimeList.Enabled = False
+        cmdClearSchedule.Enabled = False
+        cmbAMPM.Enabled = False
+        cmbDayList.Enabled = False
+        chkEmailNotify.Enabled = False
+        FSW1.EnableRaisingEvents = False
         ' With the timer stopped, t_Elapsed no longer updates the status bar, so it is set here.
         t.Stop()
 

@@ -4,7 +4,7 @@ Imports Microsoft.Win32
 Public Class frmSplash
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-        Application.Exit()
+        End
     End Sub
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
