@@ -9,8 +9,21 @@ Imports System.Threading
 Public Class Harness
     Public Shared Messages As New List(Of String)
     Public Shared LicenceText As String
-    ''' <summary>Answers a file or folder dialog; when Nothing the dialog is cancelled.</summary>
-    Public Shared AnswerDialog As Action(Of Form)
+    Shared answerWith As Action(Of Form)
+
+    ''' <summary>
+    ''' Answers the next file or folder dialog; when Nothing dialogs are cancelled. A dialog keeps
+    ''' its form between showings, so setting this lets that form be answered again.
+    ''' </summary>
+    Public Shared Property AnswerDialog As Action(Of Form)
+        Get
+            Return answerWith
+        End Get
+        Set(ByVal value As Action(Of Form))
+            answerWith = value
+            answered.RemoveWhere(Function(f) f.GetType().Name = "DialogForm")
+        End Set
+    End Property
     Shared answered As New HashSet(Of Form)
     Shared folders As New List(Of String)
 
@@ -65,7 +78,7 @@ Public Class Harness
                 f.BeginInvoke(New Action(Sub() f.DialogResult = DialogResult.OK))
             ElseIf f.GetType().Name = "DialogForm" Then
                 answered.Add(f)
-                If AnswerDialog Is Nothing Then f.DialogResult = DialogResult.Cancel Else AnswerDialog(f)
+                If answerWith Is Nothing Then f.DialogResult = DialogResult.Cancel Else answerWith(f)
             End If
         Next
     End Sub
