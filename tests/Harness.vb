@@ -78,7 +78,9 @@ Public Class Harness
                 f.BeginInvoke(New Action(Sub() f.DialogResult = DialogResult.OK))
             ElseIf f.GetType().Name = "DialogForm" Then
                 answered.Add(f)
-                If answerWith Is Nothing Then f.DialogResult = DialogResult.Cancel Else answerWith(f)
+                Dim answer = If(answerWith, Sub(d As Form) d.DialogResult = DialogResult.Cancel)
+                ' Answered after this tick, so boxes the dialog opens in turn are answered too.
+                f.BeginInvoke(New Action(Sub() answer(f)))
             End If
         Next
     End Sub

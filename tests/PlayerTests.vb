@@ -52,6 +52,8 @@ Public Class PlayerTests
                 Dim main = Harness.StartMain()
                 main.MenuItem17.PerformClick()
                 Dim player = OpenPlayers().Single()
+                ' Where a person would browse to; the dialog otherwise opens where it was last.
+                player.OpenFileDialog1.InitialDirectory = folder
                 Dim pick = wave
                 Dim answer As Action(Of Form) =
                     Sub(dialog)
