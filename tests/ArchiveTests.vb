@@ -8,12 +8,8 @@ Public Class ArchiveTests
         Harness.RunOnUi(
             Sub()
                 Dim vm As String = Nothing, archive As String = Nothing
-                Harness.MakeMailboxes(vm, archive)
+                Dim main = Harness.StartWithMailboxList(vm, archive)
                 File.WriteAllBytes(Path.Combine(vm, "root.wav"), New Byte() {9})
-                Dim main = Harness.StartMain()
-                Harness.SetPaths(main, vm, archive)
-                Harness.ClickTab(main, main.tabMainPage)
-                main.Button2.PerformClick()
                 Assert.True(main.btnArchAll.Enabled)
                 main.btnArchAll.PerformClick()
 
@@ -32,11 +28,7 @@ Public Class ArchiveTests
         Harness.RunOnUi(
             Sub()
                 Dim vm As String = Nothing, archive As String = Nothing
-                Harness.MakeMailboxes(vm, archive)
-                Dim main = Harness.StartMain()
-                Harness.SetPaths(main, vm, archive)
-                Harness.ClickTab(main, main.tabMainPage)
-                main.Button2.PerformClick()
+                Dim main = Harness.StartWithMailboxList(vm, archive)
                 Dim box2 = main.ChkLst1.Items.IndexOf(Path.Combine(vm, "Box2"))
                 main.ChkLst1.SetItemChecked(box2, True)
                 main.ChkLst1.SelectedIndex = box2
@@ -62,11 +54,7 @@ Public Class ArchiveTests
         Harness.RunOnUi(
             Sub()
                 Dim vm As String = Nothing, archive As String = Nothing
-                Harness.MakeMailboxes(vm, archive)
-                Dim main = Harness.StartMain()
-                Harness.SetPaths(main, vm, archive)
-                Harness.ClickTab(main, main.tabMainPage)
-                main.Button2.PerformClick()
+                Dim main = Harness.StartWithMailboxList(vm, archive)
                 ' An open file that shares nothing cannot be copied.
                 Using locked As New FileStream(Path.Combine(vm, "Box1", "a.wav"), FileMode.Open, FileAccess.ReadWrite, FileShare.None)
                     main.btnArchAll.PerformClick()
@@ -86,11 +74,7 @@ Public Class ArchiveTests
         Harness.RunOnUi(
             Sub()
                 Dim vm As String = Nothing, archive As String = Nothing
-                Harness.MakeMailboxes(vm, archive)
-                Dim main = Harness.StartMain()
-                Harness.SetPaths(main, vm, archive)
-                Harness.ClickTab(main, main.tabMainPage)
-                main.Button2.PerformClick()
+                Dim main = Harness.StartWithMailboxList(vm, archive)
                 main.btnArchAll.PerformClick()
                 Assert.Contains("Total Files Copied: 3 Total Size: 4 MB", Harness.Log(main))
 

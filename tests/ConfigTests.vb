@@ -29,11 +29,7 @@ Public Class ConfigTests
         Harness.RunOnUi(
             Sub()
                 Dim vm As String = Nothing, archive As String = Nothing
-                Harness.MakeMailboxes(vm, archive)
-                Dim main = Harness.StartMain()
-                Harness.SetPaths(main, vm, archive)
-                Harness.ClickTab(main, main.tabMainPage)
-                main.Button2.PerformClick()
+                Dim main = Harness.StartWithMailboxList(vm, archive)
                 Assert.Equal({Path.Combine(vm, "Box1"), Path.Combine(vm, "Box2")}, main.ChkLst1.Items.Cast(Of String).OrderBy(Function(i) i).ToArray())
                 Assert.Contains("Folder: - Box2 Loaded", Harness.Log(main))
                 Assert.True(main.ChkLst1.Enabled)

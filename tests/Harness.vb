@@ -128,6 +128,16 @@ Public Class Harness
         File.WriteAllBytes(Path.Combine(vm, "Box2", "c.wav"), Enumerable.Repeat(CByte(5), 1024 * 1024).ToArray())
     End Sub
 
+    ''' <summary>Starts on the Archive Manager tab with the mailboxes of MakeMailboxes listed.</summary>
+    Public Shared Function StartWithMailboxList(ByRef vm As String, ByRef archive As String) As frmMAIN
+        MakeMailboxes(vm, archive)
+        Dim main = StartMain()
+        SetPaths(main, vm, archive)
+        ClickTab(main, main.tabMainPage)
+        main.Button2.PerformClick()
+        Return main
+    End Function
+
     ''' <summary>Fills both paths and opens the other tabs the way a click on a tab does.</summary>
     Public Shared Sub SetPaths(ByVal main As frmMAIN, ByVal vm As String, ByVal archive As String)
         main.txtPathLoc.Text = vm
