@@ -86,7 +86,7 @@ Public Class PlayerTests
         Try
             ' Caller ID and name end at the first zero byte; the stamp counts seconds from 1901.
             Dim stamp As New Date(2031, 12, 31, 23, 59, 58)
-            Dim wave As New VMPROArchiveManager4.AvayaWave(MakeWave(folder, 16001, "201", "A", stamp))
+            Dim wave As New VMPROArchiveManager4.AvayaWave(MakeWave(folder, 16001, "201" & ChrW(0) & "99", "A" & ChrW(0) & "B", stamp))
             Assert.Equal("201", wave.GetAvayaCIDInfo())
             Assert.Equal("A", wave.GetAvayaCIDNameInfo())
             Assert.Equal(stamp, wave.GetAvayaDateTimeInfoasUTC())
