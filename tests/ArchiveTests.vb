@@ -4,6 +4,14 @@ Public Class ArchiveTests
         Return Directory.GetDirectories(Path.Combine(archive, kind))
     End Function
 
+    ''' <summary>Checks a mailbox, then selects it, as a click does, which enables btnArchSel.</summary>
+    Private Shared Function CheckMailbox(ByVal main As frmMAIN, ByVal folder As String) As Integer
+        Dim index = main.ChkLst1.Items.IndexOf(folder)
+        main.ChkLst1.SetItemChecked(index, True)
+        main.ChkLst1.SelectedIndex = index
+        Return index
+    End Function
+
     <Fact> Public Sub ArchiveAll_CopiesEveryFileWithItsSubfolder()
         Harness.RunOnUi(
             Sub()
@@ -29,9 +37,7 @@ Public Class ArchiveTests
             Sub()
                 Dim vm As String = Nothing, archive As String = Nothing
                 Dim main = Harness.StartWithMailboxList(vm, archive)
-                Dim box2 = main.ChkLst1.Items.IndexOf(Path.Combine(vm, "Box2"))
-                main.ChkLst1.SetItemChecked(box2, True)
-                main.ChkLst1.SelectedIndex = box2
+                Dim box2 = CheckMailbox(main, Path.Combine(vm, "Box2"))
                 Assert.True(main.btnArchSel.Enabled)
                 main.btnArchSel.PerformClick()
 
@@ -78,9 +84,7 @@ Public Class ArchiveTests
                 main.btnArchAll.PerformClick()
                 Assert.Contains("Total Files Copied: 3 Total Size: 4 MB", Harness.Log(main))
 
-                Dim box2 = main.ChkLst1.Items.IndexOf(Path.Combine(vm, "Box2"))
-                main.ChkLst1.SetItemChecked(box2, True)
-                main.ChkLst1.SelectedIndex = box2
+                CheckMailbox(main, Path.Combine(vm, "Box2"))
                 main.btnArchSel.PerformClick()
                 Assert.EndsWith("Total Files Copied: 1 Total Size: 1 MB", CStr(main.lstStatus.Items(1)))
             End Sub)

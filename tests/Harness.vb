@@ -163,12 +163,14 @@ Public Class Harness
         Return t.GetMethod(method, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(target, args)
     End Function
 
+    Shared ReadOnly targetTimeField As FieldInfo = GetType(frmMAIN).GetField("targetTime", BindingFlags.NonPublic Or BindingFlags.Instance)
+
     Public Shared Property TargetTime(ByVal main As frmMAIN) As Date
         Get
-            Return CDate(GetType(frmMAIN).GetField("targetTime", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(main))
+            Return CDate(targetTimeField.GetValue(main))
         End Get
         Set(ByVal value As Date)
-            GetType(frmMAIN).GetField("targetTime", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(main, value)
+            targetTimeField.SetValue(main, value)
         End Set
     End Property
 
