@@ -206,16 +206,19 @@ Public Class AvayaWave
 
         BytesRead = FirstFileStream.Read(MainChunk, 0, MainChunk.Length)
         If BytesRead <> MainChunk.Length Then
+            FirstFileStream.Close()
             Throw New Exception("Error Reading File")
         End If
         WholeFileSize = TestReader.ReadInt32
         BytesRead = FirstFileStream.Read(FileType, 0, FileType.Length)
         If BytesRead <> FileType.Length Then
+            FirstFileStream.Close()
             Throw New Exception("Error Reading File")
         End If
 
         Dim FileTypeName As String = FromASCII.GetString(FileType)
         If FileTypeName <> "WAVE" Then
+            FirstFileStream.Close()
             Throw New Exception("Invalid Wave File")
         End If
 
@@ -263,7 +266,7 @@ Public Class Chunk
     Public Function GetChunk(ByVal FileNameToRead As String, ByVal OffsetToStart As Int32) As Boolean
         Dim FromASCII As New System.Text.ASCIIEncoding()
         Dim BytesRead As Integer
-        Dim FirstFileStream As System.IO.FileStream = IO.File.Open(FileNameToRead, IO.FileMode.Open)
+        Dim FirstFileStream As System.IO.FileStream = IO.File.Open(FileNameToRead, IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.Read)
 
         FirstFileStream.Seek(OffsetToStart, System.IO.SeekOrigin.Begin)
 
@@ -274,6 +277,7 @@ Public Class Chunk
         End Try
 
         If BytesRead <> ChunkID.Length Then
+            FirstFileStream.Close()
             Throw New Exception("Unexpected End of File")
         End If
         ChunkIDString = FromASCII.GetString(ChunkID)
@@ -290,7 +294,8 @@ Public Class Chunk
         ChunkData = DataSizeReader.ReadBytes(BytesToRead)
         DataSizeReader.Close()
         FirstFileStream.Close()
-        Length = ChunkID.Length + 4 + ChunkDataSize
+        ' A chunk of odd size is followed by a pad byte, so the next chunk starts after it.
+        Length = ChunkID.Length + 4 + ChunkDataSize + (ChunkDataSize And 1)
     End Function
 
 End Class

@@ -516,8 +516,8 @@ Partial Public Class frmMAIN : Inherits System.Windows.Forms.Form
     Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click
 
         Dim smail As New System.Web.Mail.MailMessage
-        'check to make sure all boxes are filled in
-        If txtSMTPSVR.Text = "" And txtUSERName.Text = "" And txtUSRPasswd.Text = "" Then
+        'check to make sure the server box is filled in; the login is only needed with authentication
+        If txtSMTPSVR.Text = "" Then
             MsgBox("You need to fill out all of the SMTP server information for this option to work properly!", MsgBoxStyle.Information)
             Exit Sub
         Else
@@ -564,8 +564,8 @@ Partial Public Class frmMAIN : Inherits System.Windows.Forms.Form
     ''' </summary>
     Private Sub EmailNotification()
         Dim smail As New System.Web.Mail.MailMessage
-        'check to make sure all boxes are filled in
-        If txtSMTPSVR.Text = "" And txtUSERName.Text = "" And txtUSRPasswd.Text = "" Then
+        'check to make sure the server box is filled in; the login is only needed with authentication
+        If txtSMTPSVR.Text = "" Then
             MsgBox("You need to fill out all of the SMTP server information for this option to work properly!", MsgBoxStyle.Information)
             Exit Sub
         Else

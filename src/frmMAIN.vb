@@ -89,7 +89,7 @@ Partial Public Class frmMAIN
     ''' </summary>
     Dim strLAMEPath As String = Application.StartupPath + "\lame.exe"
     Dim strCountdown As String
-    Private Declare Function waveOutGetNumDevs Lib "winmm.dll" () As Long
+    Private Declare Function waveOutGetNumDevs Lib "winmm.dll" () As Integer
 #Region " Main "
 
   

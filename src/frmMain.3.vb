@@ -110,7 +110,7 @@ Partial Public Class frmMAIN
         Dim MyWave As New frmWAVPlayer()
         Dim DevCount As Long
         DevCount = waveOutGetNumDevs()
-        If DevCount < 0 Then
+        If DevCount = 0 Then
             MessageBox.Show("Computer DOES NOT HAVE SOUND CARD!", "NO SOUND CARD", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub
         End If
@@ -187,7 +187,7 @@ Partial Public Class frmMAIN
         Dim MyWave As New frmWAVPlayer()
         Dim DevCount As Long
         DevCount = waveOutGetNumDevs()
-        If DevCount < 0 Then
+        If DevCount = 0 Then
             MessageBox.Show("Computer DOES NOT HAVE SOUND CARD!", "NO SOUND CARD", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub
         End If
@@ -222,7 +222,7 @@ Partial Public Class frmMAIN
         Dim requiresAuth_txt As String
 
         'Create a new XmlTextWriter
-        Dim settings As New XmlTextWriter(Application.StartupPath & "\" & "Settings.xml", System.Text.Encoding.ASCII)
+        Dim settings As New XmlTextWriter(Application.StartupPath & "\" & "Settings.xml", System.Text.Encoding.UTF8)
 
         'Set format indentation to true
         settings.Formatting = Formatting.Indented
@@ -414,12 +414,15 @@ Partial Public Class frmMAIN
     Private Sub t_Elapsed(ByVal sender As System.Object, ByVal e As System.Timers.ElapsedEventArgs) Handles t.Elapsed
         Dim ts As TimeSpan = targetTime.Subtract(Now)
         If ts.TotalSeconds <= 0 Then
-            ' cmdSetSchedule_Click moves targetTime to the next period before the archive runs,
-            ' whichever tab is showing. Later ticks then count down to the new time.
-            cmdSetSchedule_Click(cmdSetSchedule, EventArgs.Empty)
-            MsgBox(DateTime.Now.ToString, 0, Nothing)
+            ' The timer is stopped so no later tick starts the archive again while it runs. Its
+            ' message boxes wait for a user, so they come after the archive: cmdSetSchedule_Click
+            ' then moves targetTime to the next period, whichever tab is showing, and starts the
+            ' timer again. Later ticks then count down to the new time.
+            t.Stop()
             Me.WindowState = FormWindowState.Normal
             ArchiveAction()
+            cmdSetSchedule_Click(cmdSetSchedule, EventArgs.Empty)
+            MsgBox(DateTime.Now.ToString, 0, Nothing)
             Exit Sub
         End If
 
@@ -617,6 +620,10 @@ Partial Public Class frmMAIN
 
 #Region "Open Archive on init of Form"
     Private Sub cmdOpenArchive_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdOpenArchive.Click
+        If txtArchivePath.Text = "" Then
+            MsgBox("Please enter a path to where the files will be archived to first.", MsgBoxStyle.Exclamation, "Archive Folder Error")
+            Exit Sub
+        End If
         System.Diagnostics.Process.Start(txtArchivePath.Text)
         lstStatus.Items.Insert(0, Now & "   Archive Folder Opened Successfully.")
     End Sub

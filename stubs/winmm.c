@@ -4,17 +4,23 @@
  * finds it for `Declare ... Lib "winmm.dll"`. Only the one function the program calls.
  *
  * waveOutGetNumDevs: the number of sound playback devices this machine really has,
- * counted as the ALSA playback device nodes /dev/snd/pcmC*D*p.
+ * counted as the ALSA playback device nodes /dev/snd/pcmC*D*p. The environment variable
+ * WINMM_SOUND_DEVICES, when set, is the pattern of those nodes instead (the tests point it
+ * at folders of their own).
  */
 #include <stddef.h>
+#include <stdlib.h>
 #include <glob.h>
 
-long long waveOutGetNumDevs(void)
+unsigned int waveOutGetNumDevs(void)
 {
     glob_t found;
-    long long count = 0;
-    if (glob("/dev/snd/pcmC*D*p", 0, NULL, &found) == 0) {
-        count = (long long)found.gl_pathc;
+    unsigned int count = 0;
+    const char *pattern = getenv("WINMM_SOUND_DEVICES");
+    if (pattern == NULL)
+        pattern = "/dev/snd/pcmC*D*p";
+    if (glob(pattern, 0, NULL, &found) == 0) {
+        count = (unsigned int)found.gl_pathc;
         globfree(&found);
     }
     return count;

@@ -22,6 +22,12 @@ Public Class ConfigTests
                 Harness.ClickTab(main, main.tabSchedulePage)
                 Assert.Same(main.tabSchedulePage, main.TabControl1.SelectedTab)
                 Assert.True(main.tabSchedulePage.Enabled And main.tabNotify.Enabled And main.tabMainPage.Enabled)
+
+                ' The archive path emptied, and its tab reached by keyboard, which no click checks.
+                main.txtArchivePath.Text = ""
+                main.TabControl1.SelectedTab = main.tabMainPage
+                main.cmdOpenArchive.PerformClick()
+                Assert.True(Harness.HasMessage("Please enter a path to where the files will be archived to first."))
             End Sub)
     End Sub
 
@@ -60,7 +66,7 @@ Public Class ConfigTests
     <Fact> Public Sub SavedSettings_AreRestoredAtTheNextStart()
         Harness.RunOnUi(
             Sub()
-                Dim vm = Harness.NewFolder(), archive = Harness.NewFolder()
+                Dim vm = Path.Combine(Harness.NewFolder(), "Boîte vocale"), archive = Path.Combine(Harness.NewFolder(), "Archivé")
                 Dim main = Harness.StartMain()
                 Harness.SetPaths(main, vm, archive)
                 main.radioWeekly.Checked = True

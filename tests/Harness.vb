@@ -9,6 +9,8 @@ Imports System.Threading
 Public Class Harness
     Public Shared Messages As New List(Of String)
     Public Shared LicenceText As String
+    ''' <summary>While True, message boxes are left open, as on a machine no one is at.</summary>
+    Public Shared LeaveBoxesOpen As Boolean
     Shared answerWith As Action(Of Form)
 
     ''' <summary>
@@ -37,7 +39,7 @@ Public Class Harness
         Dim failure As Exception = Nothing
         Dim th As New Thread(
             Sub()
-                Messages.Clear() : answered.Clear() : LicenceText = Nothing : AnswerDialog = Nothing
+                Messages.Clear() : answered.Clear() : LicenceText = Nothing : AnswerDialog = Nothing : LeaveBoxesOpen = False
                 File.Delete(BesideExe("Settings.xml")) : File.Delete(BesideExe("ErrorReport.txt"))
                 Dim watcher As New System.Windows.Forms.Timer With {.Interval = 50}
                 AddHandler watcher.Tick, AddressOf AnswerBoxes
@@ -70,7 +72,7 @@ Public Class Harness
                 answered.Add(f)
                 LicenceText = CType(f, frmSplash).rtf1.Text
                 CType(f, frmSplash).Button2.PerformClick()
-            ElseIf f.GetType().Name = "MessageBoxForm" Then
+            ElseIf f.GetType().Name = "MessageBoxForm" AndAlso Not LeaveBoxesOpen Then
                 answered.Add(f)
                 SyncLock Messages
                     Messages.Add(f.Text & ": " & CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
@@ -109,6 +111,15 @@ Public Class Harness
             Application.DoEvents()
             Thread.Sleep(20)
         End While
+    End Sub
+
+    ''' <summary>Gives the winmm.dll stand-in a machine with this many sound playback devices.</summary>
+    Public Shared Sub SoundDevices(ByVal count As Integer)
+        Dim folder = NewFolder()
+        For i = 1 To count
+            File.WriteAllBytes(Path.Combine(folder, "pcmC0D" & i & "p"), New Byte() {})
+        Next
+        Environment.SetEnvironmentVariable("WINMM_SOUND_DEVICES", Path.Combine(folder, "pcmC*D*p"))
     End Sub
 
     Public Shared Function NewFolder() As String

@@ -4,7 +4,7 @@ Public Class PlayerTests
     Shared ReadOnly Origin As New Date(1901, 1, 1)
 
     ''' <summary>An 8 kHz 16-bit mono PCM wave with dataBytes of silence and, when cid is given, an ALCH chunk.</summary>
-    Public Shared Function MakeWave(ByVal folder As String, ByVal dataBytes As Integer, Optional ByVal cid As String = Nothing, Optional ByVal cidName As String = Nothing, Optional ByVal stamp As Date = Nothing) As String
+    Public Shared Function MakeWave(ByVal folder As String, ByVal dataBytes As Integer, Optional ByVal cid As String = Nothing, Optional ByVal cidName As String = Nothing, Optional ByVal stamp As Date = Nothing, Optional ByVal oddChunk As Boolean = False) As String
         Dim body As New MemoryStream()
         Dim w As New BinaryWriter(body)
         w.Write(Encoding.ASCII.GetBytes("WAVE"))
@@ -17,6 +17,7 @@ Public Class PlayerTests
             BitConverter.GetBytes(CUInt((stamp - Origin).TotalSeconds)).CopyTo(alch, 96)
             w.Write(Encoding.ASCII.GetBytes("ALCH")) : w.Write(alch.Length) : w.Write(alch)
         End If
+        If oddChunk Then w.Write(Encoding.ASCII.GetBytes("LIST")) : w.Write(3) : w.Write(New Byte() {1, 2, 3, 0})
         w.Write(Encoding.ASCII.GetBytes("data")) : w.Write(dataBytes) : w.Write(New Byte(dataBytes - 1) {})
         Dim file = Path.Combine(folder, Guid.NewGuid().ToString("N") & ".wav")
         Using out As New BinaryWriter(IO.File.Create(file))
@@ -32,6 +33,7 @@ Public Class PlayerTests
     <Fact> Public Sub Player_OpensFromTheMenuAndFromTheButton()
         Harness.RunOnUi(
             Sub()
+                Harness.SoundDevices(1)
                 Dim main = Harness.StartMain()
                 main.MenuItem17.PerformClick()
                 Assert.Single(OpenPlayers())
@@ -40,6 +42,12 @@ Public Class PlayerTests
                 main.Button3.PerformClick()
                 Assert.Equal(2, OpenPlayers().Length)
                 Assert.Contains("Message File Player Opened Successfully.", Harness.Log(main))
+
+                Harness.SoundDevices(0)
+                main.MenuItem17.PerformClick()
+                main.Button3.PerformClick()
+                Assert.Equal(2, OpenPlayers().Length)
+                Assert.Equal(2, Harness.Messages.Where(Function(m) m.Contains("Computer DOES NOT HAVE SOUND CARD!")).Count())
             End Sub)
     End Sub
 
@@ -49,6 +57,7 @@ Public Class PlayerTests
                 Dim folder = Harness.NewFolder()
                 Dim stamp As New Date(2020, 5, 17, 10, 30, 0)
                 Dim wave = MakeWave(folder, 26000, "7145551212", "JOHN SMITH", stamp)
+                Harness.SoundDevices(1)
                 Dim main = Harness.StartMain()
                 main.MenuItem17.PerformClick()
                 Dim player = OpenPlayers().Single()
@@ -62,7 +71,10 @@ Public Class PlayerTests
                         CType(GetType(FileDialog).GetField("openSaveButton", fields).GetValue(player.OpenFileDialog1), Button).PerformClick()
                     End Sub
                 Harness.AnswerDialog = answer
-                player.btnOpen.PerformClick()
+                ' The voicemail server still has the message open for reading.
+                Using held As New FileStream(wave, FileMode.Open, FileAccess.Read, FileShare.Read)
+                    player.btnOpen.PerformClick()
+                End Using
                 Assert.Equal("Caller ID : 7145551212", player.lblCID.Text)
                 Assert.Equal("Caller Name : JOHN SMITH", player.lblCIDName.Text)
                 Assert.Equal("Date and Time : " & CStr(TimeZone.CurrentTimeZone.ToLocalTime(stamp)), player.lblDateTime.Text)
@@ -93,7 +105,8 @@ Public Class PlayerTests
             ' 16001 bytes / 2 per block / 8000 per second = 1.0000625 s, shown as 1.0.
             Assert.Equal(1.0F, wave.GetWavefileLength())
 
-            Dim plain As New VMPROArchiveManager4.AvayaWave(MakeWave(folder, 12000))
+            ' A chunk of odd size before the data is followed by its pad byte.
+            Dim plain As New VMPROArchiveManager4.AvayaWave(MakeWave(folder, 12000, oddChunk:=True))
             Assert.Equal("", plain.GetAvayaCIDInfo())
             Assert.Equal("", plain.GetAvayaCIDNameInfo())
             Assert.Equal(0.8F, plain.GetWavefileLength())

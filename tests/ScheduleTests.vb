@@ -51,16 +51,25 @@ Public Class ScheduleTests
             Sub()
                 Dim vm As String = Nothing, archive As String = Nothing
                 Harness.MakeMailboxes(vm, archive)
+                ' Enough messages that the archive outlasts a tick of the timer.
+                For i = 1 To 20
+                    File.WriteAllBytes(Path.Combine(vm, "Box2", i & ".wav"), New Byte() {1})
+                Next
                 Dim main = StartOnSchedule(vm, archive)
                 Dim nextHour = SetSchedule(main, main.radioHourly, "1", "A.M.")
                 Harness.ClickTab(main, main.tabMainPage)
+                ' No one is at the machine to answer the boxes of the scheduled run.
+                Harness.LeaveBoxesOpen = True
                 Harness.TargetTime(main) = Now.AddSeconds(-1)
                 Dim runs = Path.Combine(archive, "ARCHIVED_ALL_FOLDERS")
-                Harness.WaitFor(Function() Harness.Log(main).Contains("Total Files Copied: 3"), "the scheduled archive")
+                ' The log is read only once the run waits on its boxes, as it is written from the timer's thread.
+                Harness.WaitFor(Function() Harness.TargetTime(main) = nextHour, "the scheduled archive")
                 Harness.Pump(2500)
-                Assert.Single(Directory.GetDirectories(runs))
-                Assert.Equal(nextHour, Harness.TargetTime(main))
-                Assert.True(File.Exists(Path.Combine(Directory.GetDirectories(runs)(0), "Box2", "c.wav")))
+                Dim run = Directory.GetDirectories(runs).Single()
+                Assert.Equal(23, Directory.GetFiles(run, "*", SearchOption.AllDirectories).Length)
+                Assert.Contains("Total Files Copied: 23", Harness.Log(main))
+                Harness.LeaveBoxesOpen = False
+                Harness.WaitFor(Function() Harness.Messages.Count = 3, "the boxes after the scheduled run")
             End Sub)
     End Sub
 
