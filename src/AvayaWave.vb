@@ -145,14 +145,14 @@ Public Class AvayaWave
             'nothing to do here
         Else
             Dim FromASCII As New System.Text.ASCIIEncoding()
-            Dim ContinueAvayaCID As Boolean = False
+            Dim ZeroByteFound As Boolean = False
             Dim NewChar As Byte = Nothing
             Dim VoicePrintCID() As Byte = New Byte(31) {}
             Dim VoicePrintCIDName() As Byte = New Byte(31) {}
 
-            ContinueAvayaCID = False
+            ZeroByteFound = False
             Dim CIDByteCounter As Integer = 0
-            Do While Not (ContinueAvayaCID)
+            Do While Not (ZeroByteFound)
                 If CIDByteCounter >= VoicePrintCID.Length OrElse 32 + CIDByteCounter >= AvayaChunk.ChunkData.Length Then
                     Exit Do
                 End If
@@ -161,15 +161,15 @@ Public Class AvayaWave
                     VoicePrintCID(CIDByteCounter) = NewChar
                     CIDByteCounter += 1
                 Else
-                    ContinueAvayaCID = True
+                    ZeroByteFound = True
                 End If
             Loop
             ReDim Preserve VoicePrintCID(CIDByteCounter - 1)
 
-            ContinueAvayaCID = False
+            ZeroByteFound = False
             CIDByteCounter = 0
             NewChar = 0
-            Do While Not (ContinueAvayaCID)
+            Do While Not (ZeroByteFound)
                 If CIDByteCounter >= VoicePrintCIDName.Length OrElse 64 + CIDByteCounter >= AvayaChunk.ChunkData.Length Then
                     Exit Do
                 End If
@@ -178,7 +178,7 @@ Public Class AvayaWave
                     VoicePrintCIDName(CIDByteCounter) = NewChar
                     CIDByteCounter += 1
                 Else
-                    ContinueAvayaCID = True
+                    ZeroByteFound = True
                 End If
             Loop
             ReDim Preserve VoicePrintCIDName(CIDByteCounter - 1)

@@ -14,20 +14,20 @@ Partial Public Class frmMAIN : Inherits System.Windows.Forms.Form
             Dim iCounter As Integer
             Dim diInfo As DirectoryInfo
             Dim sInfo As String
-            Dim turboInfoz As DirectoryInfo
+            Dim diSubFolder As DirectoryInfo
 
             iCounter = 0
             diInfo = New DirectoryInfo(txtPathLoc.Text)
 
-            For Each turboInfoz In diInfo.GetDirectories()
-                sInfo = (turboInfoz.Name)
+            For Each diSubFolder In diInfo.GetDirectories()
+                sInfo = (diSubFolder.Name)
 
                 iCounter = iCounter + 1
                 'Put info of file selected in listbox one by one
                 lstStatus.Items.Insert(0, (Now & "    Folder: - " & sInfo & " Loaded"))
                 ' Stores the full path, because btnArchSel_Click passes each checked entry
                 ' straight to ArchiveAction2.
-                ChkLst1.Items.Add(turboInfoz.FullName)
+                ChkLst1.Items.Add(diSubFolder.FullName)
             Next
 
             ' With no subfolders, the list is disabled and filled with the root's .wav files
@@ -86,7 +86,7 @@ Partial Public Class frmMAIN : Inherits System.Windows.Forms.Form
         tabSchedulePage.Enabled = False
         tabNotify.Enabled = False
         tabMainPage.Enabled = False
-        Dim loop2 As Integer
+        Dim iHourIndex As Integer
         Dim objtabcollection As TabControl.TabPageCollection
         With TabControl1
             objtabcollection = .TabPages
@@ -104,10 +104,10 @@ Partial Public Class frmMAIN : Inherits System.Windows.Forms.Form
         btnArchAll.Enabled = False
         ' Turns the 24-hour hour into the 12-hour list index, where index 0 is 1 o'clock. Hour 0
         ' gives 12, so index 11; hour 15 gives 3, so index 2.
-        loop2 = targetTime.Hour Mod 12
-        If loop2 = 0 Then loop2 = 12
-        loop2 = loop2 - 1
-        cmbTimeList.SelectedIndex = loop2
+        iHourIndex = targetTime.Hour Mod 12
+        If iHourIndex = 0 Then iHourIndex = 12
+        iHourIndex = iHourIndex - 1
+        cmbTimeList.SelectedIndex = iHourIndex
 
         ' Hours 12 to 23 pick the second entry (PM).
         If targetTime.Hour >= 12 And targetTime.Hour <= 23 Then
@@ -138,7 +138,7 @@ Partial Public Class frmMAIN : Inherits System.Windows.Forms.Form
         ArchiveAction()
     End Sub
 
-    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnArchAll.Click
+    Private Sub btnArchAll_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnArchAll.Click
 
         ArchiveAction()
     End Sub
@@ -197,7 +197,7 @@ Partial Public Class frmMAIN : Inherits System.Windows.Forms.Form
         Dim fiDestFile As FileInfo
         Dim sDestinationFile As String
         Dim diDestPath As DirectoryInfo
-        Dim zz As FileCopyAction
+        Dim oFileCopy As FileCopyAction
 
 
         Cancel = False
@@ -282,21 +282,21 @@ Partial Public Class frmMAIN : Inherits System.Windows.Forms.Form
                             Exit Sub
                         End If
 
-                        zz = New FileCopyAction(fiSourceFile.FullName, fiDestFile.FullName)
+                        oFileCopy = New FileCopyAction(fiSourceFile.FullName, fiDestFile.FullName)
                         ' Polls every 100 ms and pumps the message queue, so the form keeps
                         ' repainting and taking input while FileCopyAction works.
-                        While Not (zz.hasCompleted())
+                        While Not (oFileCopy.hasCompleted())
                             System.Threading.Thread.Sleep(100)
                             Application.DoEvents()
                         End While
                         ' A failed copy is only logged and not added to FilesCopied and totalSize.
-                        If (zz.hasErrored() = True) Then
-                            lstStatus.Items.Insert(0, (Now & "   " & zz.Ex().ToString & vbCrLf & "With: From-" & fiSourceFile.FullName & " To-" & fiDestFile.FullName & vbCrLf & vbCrLf))
+                        If (oFileCopy.hasErrored() = True) Then
+                            lstStatus.Items.Insert(0, (Now & "   " & oFileCopy.Ex().ToString & vbCrLf & "With: From-" & fiSourceFile.FullName & " To-" & fiDestFile.FullName & vbCrLf & vbCrLf))
                         Else
                             totalSize = totalSize + fiSourceFile.Length
                             FilesCopied = FilesCopied + 1
                         End If
-                        zz.Dispose()
+                        oFileCopy.Dispose()
                         ' CInt rounds to the nearest whole MB, with halves going to the even
                         ' number. For example, 1,572,864 bytes is 1.5 MB and shows as 2.
                         lstStatus.Items.Insert(0, (Now & "   " & "Total Files Copied: " & FilesCopied & " Total Size: " & CInt(totalSize / 1024 / 1024) & " MB"))
@@ -334,7 +334,7 @@ Partial Public Class frmMAIN : Inherits System.Windows.Forms.Form
         Dim fiDestFile As FileInfo
         Dim sDestinationFile As String
         Dim diDestPath As DirectoryInfo
-        Dim zz As FileCopyAction
+        Dim oFileCopy As FileCopyAction
         Dim item As String
 
         Cancel = False
@@ -410,18 +410,18 @@ Partial Public Class frmMAIN : Inherits System.Windows.Forms.Form
                             Exit Sub
                         End If
 
-                        zz = New FileCopyAction(fiSourceFile.FullName, fiDestFile.FullName)
-                        While Not (zz.hasCompleted())
+                        oFileCopy = New FileCopyAction(fiSourceFile.FullName, fiDestFile.FullName)
+                        While Not (oFileCopy.hasCompleted())
                             System.Threading.Thread.Sleep(100)
                             Application.DoEvents()
                         End While
-                        If (zz.hasErrored() = True) Then
-                            lstStatus.Items.Insert(0, (Now & "   " & zz.Ex().ToString & vbCrLf & "With: From-" & fiSourceFile.FullName & " To-" & fiDestFile.FullName & vbCrLf & vbCrLf))
+                        If (oFileCopy.hasErrored() = True) Then
+                            lstStatus.Items.Insert(0, (Now & "   " & oFileCopy.Ex().ToString & vbCrLf & "With: From-" & fiSourceFile.FullName & " To-" & fiDestFile.FullName & vbCrLf & vbCrLf))
                         Else
                             totalSize = totalSize + fiSourceFile.Length
                             FilesCopied = FilesCopied + 1
                         End If
-                        zz.Dispose()
+                        oFileCopy.Dispose()
                         lstStatus.Items.Insert(0, (Now & "   " & "Total Files Copied: " & FilesCopied & " Total Size: " & CInt(totalSize / 1024 / 1024) & " MB"))
                         lstStatus.Items.Insert(0, (Now & "   " & "DONE"))
                     Else

@@ -408,17 +408,17 @@ Partial Public Class frmMAIN
 #Region "Scheduler Misc Click Code"
 
     ''' <summary>
-    ''' Runs on every tick of t. The timer only ticks; the real deadline is targetTime, which is
-    ''' checked again on each tick.
+    ''' Runs on every tick of tmrSchedule. The timer only ticks; the real deadline is targetTime,
+    ''' which is checked again on each tick.
     ''' </summary>
-    Private Sub t_Elapsed(ByVal sender As System.Object, ByVal e As System.Timers.ElapsedEventArgs) Handles t.Elapsed
+    Private Sub tmrSchedule_Elapsed(ByVal sender As System.Object, ByVal e As System.Timers.ElapsedEventArgs) Handles tmrSchedule.Elapsed
         Dim ts As TimeSpan = targetTime.Subtract(Now)
         If ts.TotalSeconds <= 0 Then
             ' The timer is stopped so no later tick starts the archive again while it runs. Its
             ' message boxes wait for a user, so they come after the archive: cmdSetSchedule_Click
             ' then moves targetTime to the next period, whichever tab is showing, and starts the
             ' timer again. Later ticks then count down to the new time.
-            t.Stop()
+            tmrSchedule.Stop()
             Me.WindowState = FormWindowState.Normal
             ArchiveAction()
             cmdSetSchedule_Click(cmdSetSchedule, EventArgs.Empty)
@@ -498,7 +498,7 @@ Partial Public Class frmMAIN
     ''' Compares the DayOfWeek enum with the list index, so cmbDayList must list days Sunday (0)
     ''' through Saturday (6). SelectedIndex must be 0 to 6 for the loop to find a match.
     ''' </summary>
-    Private Sub scheduleDailyAtWeek(ByVal hour As Integer)
+    Private Sub scheduleWeeklyAtHour(ByVal hour As Integer)
         Dim currentTime As Date = DateTime.Now
         targetTime = New DateTime(currentTime.Year, currentTime.Month, currentTime.Day, hour, 0, 0)
         ' Moves forward at most 6 days to reach the chosen weekday.
@@ -519,9 +519,9 @@ Partial Public Class frmMAIN
     ''' targetTime.
     ''' </summary>
     Private Sub SetAlarm()
-        t.Stop()
+        tmrSchedule.Stop()
         Debug.WriteLine(targetTime.Subtract(Now).TotalSeconds & " seconds to next alarm")
-        t.Start()
+        tmrSchedule.Start()
     End Sub
 #End Region
 
@@ -547,7 +547,7 @@ Partial Public Class frmMAIN
             FSW1.Path = txtPathLoc.Text
             FSW1.IncludeSubdirectories = True
             FSW1.EnableRaisingEvents = True
-            t.Stop()
+            tmrSchedule.Stop()
             StatusBarPanel1.Text = "Time till next scheduled archive : " & "00:00"
             MsgBox("Time set to when new message is created.", MsgBoxStyle.OKOnly + MsgBoxStyle.Information, "Time Schedule Set")
             lstStatus.Items.Insert(0, Now & "   New File Arrives schedule selected.")
@@ -560,13 +560,13 @@ Partial Public Class frmMAIN
             MsgBox("Time set to Daily Archives", MsgBoxStyle.OKOnly + MsgBoxStyle.Information, "Time Schedule Set")
             lstStatus.Items.Insert(0, Now & "   Daily schedule selected.")
         ElseIf radioWeekly.Checked = True Then
-            ' An empty day list would leave no valid weekday for scheduleDailyAtWeek.
+            ' An empty day list would leave no valid weekday for scheduleWeeklyAtHour.
             If cmbDayList.Text = "" Then
                 MsgBox("Please select a day of the week to schedule.", MsgBoxStyle.OKOnly + MsgBoxStyle.Information, "Select Day")
                 lstStatus.Items.Insert(0, Now & "   Day not selected error.")
                 Exit Sub
             Else
-                scheduleDailyAtWeek(h)
+                scheduleWeeklyAtHour(h)
                 MsgBox("Time set to Weekly Archives", MsgBoxStyle.OKOnly + MsgBoxStyle.Information, "Time Schedule Set")
                 lstStatus.Items.Insert(0, Now & "   Weekly schedule selected.")
             End If
@@ -607,8 +607,9 @@ Partial Public Class frmMAIN
         cmbDayList.Enabled = False
         chkEmailNotify.Enabled = False
         FSW1.EnableRaisingEvents = False
-        ' With the timer stopped, t_Elapsed no longer updates the status bar, so it is set here.
-        t.Stop()
+        ' With the timer stopped, tmrSchedule_Elapsed no longer updates the status bar, so it is set
+        ' here.
+        tmrSchedule.Stop()
 
         lblCountdown.Text = "00:00"
         StatusBarPanel1.Text = "Schedule is not running."
@@ -649,7 +650,7 @@ Partial Public Class frmMAIN
 #End Region
 
 #Region "Add Folders"
-    Private Sub Button2_Click_1(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button2.Click
+    Private Sub Button2_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button2.Click
         ChkLst1.Enabled = True
         ' The list is cleared before AddFolders refills it, so repeated clicks do not stack
         ' duplicate entries.

@@ -45,8 +45,8 @@ Partial Public Class frmMAIN
     Friend WithEvents StatusBar1 As System.Windows.Forms.StatusBar
     Friend WithEvents StatusBarPanel1 As System.Windows.Forms.StatusBarPanel
     ''' <summary>
-    ''' Windows Forms timers raise Tick on the UI thread, so unlike t their handlers may update
-    ''' controls directly.
+    ''' Windows Forms timers raise Tick on the UI thread, so unlike tmrSchedule their handlers may
+    ''' update controls directly.
     ''' </summary>
     Friend WithEvents Timer1 As System.Windows.Forms.Timer
     Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
@@ -71,7 +71,7 @@ Partial Public Class frmMAIN
     ''' Elapsed fires once a second on a thread-pool thread unless SynchronizingObject is set, so a
     ''' handler that touches controls must marshal back through Invoke.
     ''' </summary>
-    Private WithEvents t As New System.Timers.Timer(1000)
+    Private WithEvents tmrSchedule As New System.Timers.Timer(1000)
     ''' <summary>
     ''' The settings file is looked up beside the executable, not in a user profile folder. The
     ''' literal supplies the separating backslash.
