@@ -76,7 +76,7 @@ Public Class AvayaWave
     Public Function GetAvayaDateTimeInfo() As DateTime
         Dim Zone As TimeZone = TimeZone.CurrentTimeZone
         If IsUptoDate Then
-            If AvayaDateTime = Nothing Or AvayaDateTime = #12:00:00 AM# Then
+            If AvayaDateTime = Nothing Then
                 Return Nothing
             Else
                 Return Zone.ToLocalTime(AvayaDateTime)
@@ -93,7 +93,7 @@ Public Class AvayaWave
     Public Function GetAvayaDateTimeInfoasUTC() As DateTime
         
         If IsUptoDate Then
-            If AvayaDateTime = Nothing Or AvayaDateTime = #12:00:00 AM# Then
+            If AvayaDateTime = Nothing Then
                 Return Nothing
             Else
                 Return AvayaDateTime
@@ -109,7 +109,7 @@ Public Class AvayaWave
 
     Public Function GetWavefileLength() As Single
         If IsUptoDate Then
-            If WaveLength = 0 Or WaveLength = 0.0 Then
+            If WaveLength = 0 Then
                 Return 0
             Else
                 Return WaveLength
@@ -134,12 +134,10 @@ Public Class AvayaWave
         End If
 
         Dim SamplingRate As UInt32 = BitConverter.ToUInt32(FormatChunk.ChunkData, 4)
-        Dim SamplingRateInteger As Int64 = Convert.ToInt64(SamplingRate)
         Dim BlockSize As UInt16 = BitConverter.ToUInt16(FormatChunk.ChunkData, 12)
-        Dim BlockSizeInteger As Int32 = Convert.ToInt32(BlockSize)
-        Dim WaveTicks As Int64 = CLng(DataChunk.ChunkDataSize / BlockSizeInteger)
+        Dim WaveTicks As Int64 = CLng(DataChunk.ChunkDataSize / BlockSize)
 
-        WaveLength = CSng(Math.Round((WaveTicks / SamplingRateInteger), 1))
+        WaveLength = CSng(Math.Round((WaveTicks / SamplingRate), 1))
 
         If AvayaChunk.ChunkIDString Is Nothing Then
             'nothing to do here
@@ -187,9 +185,7 @@ Public Class AvayaWave
             AvayaCIDName = FromASCII.GetString(VoicePrintCIDName)
 
             Dim TimeSinceEpoch As UInt32 = BitConverter.ToUInt32(AvayaChunk.ChunkData, 96)
-            Dim TimeSinceEpochInteger As Int64 = Convert.ToInt64(TimeSinceEpoch)
-            Dim TimeStampTS As New TimeSpan(CInt(TimeSinceEpochInteger \ SecondsPerDay), 0, 0, CInt(TimeSinceEpochInteger Mod SecondsPerDay))
-            Dim TimeStamp As TimeSpan = TimeStampTS
+            Dim TimeStamp As New TimeSpan(CInt(TimeSinceEpoch \ SecondsPerDay), 0, 0, CInt(TimeSinceEpoch Mod SecondsPerDay))
             AvayaDateTime = OriginDateTime.Add(TimeStamp)
         End If
     End Function
@@ -200,7 +196,6 @@ Public Class AvayaWave
         Dim FirstFileStream As System.IO.FileStream = IO.File.Open(Filename, IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.Read)
         Dim TestReader As New System.IO.BinaryReader(FirstFileStream)
 
-        Dim ChunkSize(100) As Byte
         Dim ChunkStartingPoint As Long
         Dim WaveHeaderSize As Integer
 
@@ -223,7 +218,7 @@ Public Class AvayaWave
         End If
 
         FirstFileStream.Close()
-        ChunkStartingPoint = CLng(FileType.Length)
+        ChunkStartingPoint = FileType.Length
         WaveHeaderSize = System.Runtime.InteropServices.Marshal.SizeOf(WholeFileSize)
         Do While ChunkStartingPoint + 8 < WholeFileSize
             Dim ChunkToWorkWith As New Chunk(Filename, CInt(ChunkStartingPoint + MainChunk.Length + WaveHeaderSize))
@@ -239,8 +234,7 @@ Public Class AvayaWave
                 Case "fact"
                     FactChunk = ChunkToWorkWith
                 Case Else
-                    Dim TempSize As Object = OtherChunks.Length
-                    ReDim Preserve OtherChunks(CInt(TempSize))
+                    ReDim Preserve OtherChunks(OtherChunks.Length)
                     OtherChunks(OtherChunks.Length - 1) = ChunkToWorkWith
             End Select
         Loop

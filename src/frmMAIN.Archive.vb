@@ -11,18 +11,15 @@ Partial Public Class frmMAIN : Inherits System.Windows.Forms.Form
             'Put current folder location into var
             'Declare var
 
-            Dim iCounter As Integer
             Dim diInfo As DirectoryInfo
             Dim sInfo As String
             Dim diSubFolder As DirectoryInfo
 
-            iCounter = 0
             diInfo = New DirectoryInfo(txtPathLoc.Text)
 
             For Each diSubFolder In diInfo.GetDirectories()
                 sInfo = (diSubFolder.Name)
 
-                iCounter = iCounter + 1
                 'Put info of file selected in listbox one by one
                 lstStatus.Items.Insert(0, (Now & "    Folder: - " & sInfo & " Loaded"))
                 ' Stores the full path, because btnArchSel_Click passes each checked entry
@@ -52,12 +49,8 @@ Partial Public Class frmMAIN : Inherits System.Windows.Forms.Form
         Try
             Dim sPath As String
             Dim sInfo As String
-            Dim fiInfo As FileInfo
-            Dim ndate As Date
 
             sPath = txtPathLoc.Text
-            fiInfo = New FileInfo(sPath)
-            ndate = fiInfo.CreationTime
 
 
             ' Only .wav files directly in the folder are listed, not those in subfolders.
@@ -150,13 +143,10 @@ Partial Public Class frmMAIN : Inherits System.Windows.Forms.Form
     Private Sub btnArchSel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnArchSel.Click
 
         Dim item As String
-        Dim i As Integer
         Dim idx As Integer
-        i = 0
         If ChkLst1.CheckedItems.Count = 0 Then
 
             MsgBox("Please Select at least one folder/file to archive.", MsgBoxStyle.Exclamation)
-            i = i + 1
             lstStatus.Items.Insert(0, (Now & "    Error 600: - General Error - No selected item"))
             Exit Sub
         End If
@@ -209,8 +199,6 @@ Partial Public Class frmMAIN : Inherits System.Windows.Forms.Form
 
         Me.btnArchAll.Enabled = False
 
-        Dim counter As Integer = 0
-
         sSourceFolder = txtPathLoc.Text
 
         If Not sSourceFolder.EndsWith("\") Then sSourceFolder = sSourceFolder & "\"
@@ -233,7 +221,6 @@ Partial Public Class frmMAIN : Inherits System.Windows.Forms.Form
         aFiles = getFilesFromDir(sSourceFolder)
 
         For i = 0 To aFiles.Length - 1
-            counter = counter + 1
             lstStatus.Items.Insert(0, (Now & "   " & aFiles(i).Name))
         Next
 
@@ -335,7 +322,6 @@ Partial Public Class frmMAIN : Inherits System.Windows.Forms.Form
         Dim sDestinationFile As String
         Dim diDestPath As DirectoryInfo
         Dim oFileCopy As FileCopyAction
-        Dim item As String
 
         Cancel = False
 
@@ -345,15 +331,10 @@ Partial Public Class frmMAIN : Inherits System.Windows.Forms.Form
 
         Me.btnArchAll.Enabled = False
 
-        Dim counter As Integer = 0
-
-
         sSourceFolder = fileName
 
         If Not sSourceFolder.EndsWith("\") Then sSourceFolder = sSourceFolder & "\"
 
-
-        item = ChkLst1.SelectedItem
 
         Dim gtDate As String
 
@@ -370,7 +351,6 @@ Partial Public Class frmMAIN : Inherits System.Windows.Forms.Form
         aFiles = getFilesFromDir(sSourceFolder)
 
         For i = 0 To aFiles.Length - 1
-            counter = counter + 1
             lstStatus.Items.Insert(0, (Now & "   " & aFiles(i).Name))
         Next
 

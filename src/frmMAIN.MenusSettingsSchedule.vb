@@ -11,16 +11,12 @@ Partial Public Class frmMAIN
 #Region "Error Handler"
 
     Private Sub MenuItem9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem9.Click
-        Dim ctr As Integer = 0
         MsgBox("Not Active in BETA Version.", MsgBoxStyle.OKOnly + MsgBoxStyle.Information, "Not yet active - Error: 615")
-        ctr = ctr + 1
         lstStatus.Items.Insert(0, Now & "    " & "Error 615: - BETA Error - Not yet active - Help Contents Item")
     End Sub
 
     Private Sub MenuItem11_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem11.Click
-        Dim ctr As Integer = 0
         MsgBox("Not Active in BETA Version.", MsgBoxStyle.OKOnly + MsgBoxStyle.Information, "Not yet active - Error: 616")
-        ctr = ctr + 1
         lstStatus.Items.Insert(0, Now & "    " & "Error 616: - BETA Error - Not yet active - Update Menu Item")
     End Sub
 
@@ -422,7 +418,7 @@ Partial Public Class frmMAIN
             Me.WindowState = FormWindowState.Normal
             ArchiveAction()
             cmdSetSchedule_Click(cmdSetSchedule, EventArgs.Empty)
-            MsgBox(DateTime.Now.ToString, 0, Nothing)
+            MsgBox(DateTime.Now.ToString, MsgBoxStyle.OKOnly, Nothing)
             Exit Sub
         End If
 
